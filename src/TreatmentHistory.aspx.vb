@@ -417,9 +417,8 @@ Public Class emr_treatmenthistory_aspx
         Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' The name is title-cased with "By " in front, so "ADMIN USER" renders "By Admin User".
-        ' Because IIf evaluates both arms, the StrConv arm runs even when the IsDBNull test is
-        ' true.
-        target.SetDataBoundString(0, Convert.ToString(IIf(IsDBNull(Container.DataItem("USERNAME")), "", "By " & StrConv(Container.DataItem("USERNAME"), VbStrConv.ProperCase)), System.Globalization.CultureInfo.CurrentCulture))
+        ' If evaluates only the arm it returns, so a NULL USERNAME gives an empty cell.
+        target.SetDataBoundString(0, Convert.ToString(If(IsDBNull(Container.DataItem("USERNAME")), "", "By " & StrConv(Container.DataItem("USERNAME"), VbStrConv.ProperCase)), System.Globalization.CultureInfo.CurrentCulture))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -739,7 +738,7 @@ Public Class emr_treatmenthistory_aspx
         Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' The recorder name has the same "By " prefix and title casing as the first table.
-        target.SetDataBoundString(0, Convert.ToString(IIf(IsDBNull(Container.DataItem("USERNAME")), "", "By " & StrConv(Container.DataItem("USERNAME"), VbStrConv.ProperCase)), System.Globalization.CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, Convert.ToString(If(IsDBNull(Container.DataItem("USERNAME")), "", "By " & StrConv(Container.DataItem("USERNAME"), VbStrConv.ProperCase)), System.Globalization.CultureInfo.CurrentCulture))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -974,7 +973,7 @@ Public Class emr_treatmenthistory_aspx
         Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' The recorder name has the same "By " prefix and title casing as the other tables.
-        target.SetDataBoundString(0, Convert.ToString(IIf(IsDBNull(Container.DataItem("USERNAME")), "", "By " & StrConv(Container.DataItem("USERNAME"), VbStrConv.ProperCase)), System.Globalization.CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, Convert.ToString(If(IsDBNull(Container.DataItem("USERNAME")), "", "By " & StrConv(Container.DataItem("USERNAME"), VbStrConv.ProperCase)), System.Globalization.CultureInfo.CurrentCulture))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
