@@ -19,7 +19,6 @@ if ! as_pg "$PGBIN/pg_ctl" -D "$RUN_DIR/pgdata" status >/dev/null; then
     as_pg "$PGBIN/pg_ctl" -D "$RUN_DIR/pgdata" -l "$RUN_DIR/postgres.log" -w \
         -o "-p $PGPORT -c listen_addresses=127.0.0.1 -k $RUN_DIR" start >/dev/null
 fi
-export PGHOST=127.0.0.1 PGPORT PGUSER=postgres
 if [ -z "$(psql -d postgres -Atc "SELECT 1 FROM pg_database WHERE datname = 'emr'")" ]; then
     psql -d postgres -qc "CREATE DATABASE emr"
     psql -d emr -q -v ON_ERROR_STOP=1 -f "$ROOT/db/schema.sql"

@@ -5,5 +5,5 @@ ROOT=$(cd "$(dirname "$0")" && pwd)
 . "$ROOT/config.sh"
 "$ROOT/start.sh"
 trap '"$ROOT/stop.sh"' EXIT
-export SITE_URL="http://127.0.0.1:$HTTP_PORT" PGHOST=127.0.0.1 PGPORT PGUSER=postgres PGDATABASE=emr
+export SITE_URL="http://127.0.0.1:$HTTP_PORT"
 dotnet test "$ROOT/tests/PageTests.vbproj" -nologo
