@@ -78,9 +78,8 @@ Public Class emr_treatmenthistory_aspx
         ' Head1 is stored in the field, so page code can reach the head element through it.
         Me.Head1 = __ctrl
         __ctrl.ID = "Head1"
-        Dim __title As HtmlTitle = Me.__BuildControl__control2()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__title)
+        __parser.AddParsedSubObject(Me.__BuildControl__control2())
         __parser.AddParsedSubObject(Me.__BuildControl__control3())
         __parser.AddParsedSubObject(Me.__BuildControl__control4())
         ' Literal text comes from the page's shared string resource, given as an offset and a
@@ -182,9 +181,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control12()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control12())
         __parser.AddParsedSubObject(Me.__BuildControl__control13())
         __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
         Return __ctrl
@@ -214,9 +212,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control15()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control15())
         Return __ctrl
     End Function
 
@@ -241,9 +238,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control17()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control17())
         Return __ctrl
     End Function
 
@@ -267,9 +263,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control19()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control19())
         Return __ctrl
     End Function
 
@@ -296,9 +291,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control21()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control21())
         Return __ctrl
     End Function
 
@@ -322,9 +316,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control23()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control23())
         Return __ctrl
     End Function
 
@@ -348,9 +341,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control25()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control25())
         Return __ctrl
     End Function
 
@@ -374,9 +366,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control27()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control27())
         Return __ctrl
     End Function
 
@@ -400,9 +391,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control29()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control29())
         Return __ctrl
     End Function
 
@@ -427,9 +417,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "left"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control31()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control31())
         Return __ctrl
     End Function
 
@@ -542,9 +531,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control38()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control38())
         __parser.AddParsedSubObject(Me.__BuildControl__control39())
         __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
         Return __ctrl
@@ -570,9 +558,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control41()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control41())
         Return __ctrl
     End Function
 
@@ -595,9 +582,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control43()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control43())
         Return __ctrl
     End Function
 
@@ -621,9 +607,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control45()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control45())
         Return __ctrl
     End Function
 
@@ -646,9 +631,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control47()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control47())
         Return __ctrl
     End Function
 
@@ -671,9 +655,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control49()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control49())
         Return __ctrl
     End Function
 
@@ -696,9 +679,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control51()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control51())
         Return __ctrl
     End Function
 
@@ -721,9 +703,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control53()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control53())
         Return __ctrl
     End Function
 
@@ -747,9 +728,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "left"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control55()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control55())
         Return __ctrl
     End Function
 
@@ -850,9 +830,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control62()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control62())
         __parser.AddParsedSubObject(Me.__BuildControl__control63())
         __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
         Return __ctrl
@@ -878,9 +857,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control65()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control65())
         Return __ctrl
     End Function
 
@@ -903,9 +881,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control67()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control67())
         Return __ctrl
     End Function
 
@@ -929,9 +906,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control69()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control69())
         Return __ctrl
     End Function
 
@@ -956,9 +932,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "center"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control71()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control71())
         Return __ctrl
     End Function
 
@@ -982,9 +957,8 @@ Public Class emr_treatmenthistory_aspx
         __ctrl.Align = "left"
         __ctrl.NoWrap = True
         CType(__ctrl, IAttributeAccessor).SetAttribute("class", "TableHead")
-        Dim __literal As DataBoundLiteralControl = Me.__BuildControl__control73()
         Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
-        __parser.AddParsedSubObject(__literal)
+        __parser.AddParsedSubObject(Me.__BuildControl__control73())
         Return __ctrl
     End Function
 
