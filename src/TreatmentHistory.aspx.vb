@@ -153,7 +153,7 @@ Public Class emr_treatmenthistory_aspx
         ' ENT_DATE must hold a date, since CDate on DBNull throws during binding. The shown text
         ' is day first with a 12-hour clock, so an entry at 14:30 shows its time as 02:30 PM. The
         ' month abbreviation and the AM/PM designator come from the current culture.
-        target.SetDataBoundString(0, Convert.ToString(CDate(Container.DataItem("ENT_DATE")).ToString("dd MMM yyyy hh:mm tt"), System.Globalization.CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, CDate(Container.DataItem("ENT_DATE")).ToString("dd MMM yyyy hh:mm tt"))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -172,7 +172,7 @@ Public Class emr_treatmenthistory_aspx
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' The hidden copy puts the month before the day, unlike the day-first text shown in the
         ' same cell. Anything that reads hidDate must parse this order.
-        target.Value = Convert.ToString(CDate(Container.DataItem("ENT_DATE")).ToString("MMM dd yyyy hh:mm tt"), System.Globalization.CultureInfo.CurrentCulture)
+        target.Value = CDate(Container.DataItem("ENT_DATE")).ToString("MMM dd yyyy hh:mm tt")
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -408,7 +408,7 @@ Public Class emr_treatmenthistory_aspx
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' The name is title-cased with "By " in front, so "ADMIN USER" renders "By Admin User".
         ' If evaluates only the arm it returns, so a NULL USERNAME gives an empty cell.
-        target.SetDataBoundString(0, Convert.ToString(If(IsDBNull(Container.DataItem("USERNAME")), "", "By " & StrConv(Container.DataItem("USERNAME"), VbStrConv.ProperCase)), System.Globalization.CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, If(IsDBNull(Container.DataItem("USERNAME")), "", "By " & StrConv(Container.DataItem("USERNAME"), VbStrConv.ProperCase)))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -505,7 +505,7 @@ Public Class emr_treatmenthistory_aspx
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' This cell uses the same date rules as the first table: ENT_DATE must not be DBNull, and
         ' the text is day first with a 12-hour clock.
-        target.SetDataBoundString(0, Convert.ToString(CDate(Container.DataItem("ENT_DATE")).ToString("dd MMM yyyy hh:mm tt"), System.Globalization.CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, CDate(Container.DataItem("ENT_DATE")).ToString("dd MMM yyyy hh:mm tt"))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -522,7 +522,7 @@ Public Class emr_treatmenthistory_aspx
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' This is month-first, like the first table's hidden date, so one parser can read hidDate
         ' from all three tables.
-        target.Value = Convert.ToString(CDate(Container.DataItem("ENT_DATE")).ToString("MMM dd yyyy hh:mm tt"), System.Globalization.CultureInfo.CurrentCulture)
+        target.Value = CDate(Container.DataItem("ENT_DATE")).ToString("MMM dd yyyy hh:mm tt")
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -719,7 +719,7 @@ Public Class emr_treatmenthistory_aspx
         Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' The recorder name has the same "By " prefix and title casing as the first table.
-        target.SetDataBoundString(0, Convert.ToString(If(IsDBNull(Container.DataItem("USERNAME")), "", "By " & StrConv(Container.DataItem("USERNAME"), VbStrConv.ProperCase)), System.Globalization.CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, If(IsDBNull(Container.DataItem("USERNAME")), "", "By " & StrConv(Container.DataItem("USERNAME"), VbStrConv.ProperCase)))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -805,7 +805,7 @@ Public Class emr_treatmenthistory_aspx
         Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' This cell uses the same date rules as the other two tables.
-        target.SetDataBoundString(0, Convert.ToString(CDate(Container.DataItem("ENT_DATE")).ToString("dd MMM yyyy hh:mm tt"), System.Globalization.CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, CDate(Container.DataItem("ENT_DATE")).ToString("dd MMM yyyy hh:mm tt"))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -821,7 +821,7 @@ Public Class emr_treatmenthistory_aspx
         Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' The hidden date is month-first, matching the other two tables.
-        target.Value = Convert.ToString(CDate(Container.DataItem("ENT_DATE")).ToString("MMM dd yyyy hh:mm tt"), System.Globalization.CultureInfo.CurrentCulture)
+        target.Value = CDate(Container.DataItem("ENT_DATE")).ToString("MMM dd yyyy hh:mm tt")
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -948,7 +948,7 @@ Public Class emr_treatmenthistory_aspx
         Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
         ' The recorder name has the same "By " prefix and title casing as the other tables.
-        target.SetDataBoundString(0, Convert.ToString(If(IsDBNull(Container.DataItem("USERNAME")), "", "By " & StrConv(Container.DataItem("USERNAME"), VbStrConv.ProperCase)), System.Globalization.CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, If(IsDBNull(Container.DataItem("USERNAME")), "", "By " & StrConv(Container.DataItem("USERNAME"), VbStrConv.ProperCase)))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
